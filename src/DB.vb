@@ -1,0 +1,3 @@
+Partial Class DB
+
+End Class
