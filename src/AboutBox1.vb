@@ -24,7 +24,7 @@ Public NotInheritable Class AboutBox1
         Dim lHost As FileSystemWatcherForm = Owner
 
         For Each AddIn As String In lHost.GetAddins()
-            Me.TextBoxDescription.AppendText(AddIn)
+            Me.TextBoxDescription.AppendText(vbCrLf & AddIn)
         Next
     End Sub
 

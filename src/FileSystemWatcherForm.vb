@@ -12,7 +12,7 @@ Public Class FileSystemWatcherForm
    Private ReadOnly m_DB As New DB
    Private ReadOnly m_CommandBarManager As ICommandBarManager = New CommandBarManager
    Private ReadOnly m_FileEventManager As IFileEventManager = New FileEventManager
-   Private ReadOnly m_UpdateFileEvent As IFileEvent = New UpdateFileEvent("Update")
+   Private ReadOnly m_UpdateFileEvent As IFileEvent = New FileEvent("Update")
 
    Private Event QueryPackage(ByVal sender As System.Object, ByVal e As IxsaTec.QueryPackageEventArgs) Implements IxsaTec.IAddinHost.QueryPackage
 
@@ -317,7 +317,7 @@ Public Class FileSystemWatcherForm
    ''' <summary>
    ''' Allows add-ins to find referenced services.
    ''' </summary>
-   Protected Overrides Function GetService(ByVal piServiceType As System.Type) As Object
+   Protected Overrides Function GetService(ByVal piServiceType As System.Type) As Object Implements IServiceProvider.GetService
       ' Services of the form come first; add-ins can also ask for IFileEventManager or DataTable,
       ' which returns the event table. Any other type gives Nothing.
       Dim loServiceObject As Object = MyBase.GetService(piServiceType)
@@ -352,6 +352,25 @@ Public Class FileSystemWatcherForm
       Return liAddins
    End Function
 #End Region
+   ''' <summary>
+   ''' Lists, after Create Add-In, the items that add-ins put on the "Tools" command bar.
+   ''' </summary>
+   Private Sub ToolsMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs)
+      ' The items of the last opening go first, so that none is listed twice.
+      While ToolsMenuItem.DropDownItems.Count > 1
+         ToolsMenuItem.DropDownItems.RemoveAt(1)
+      End While
+
+      For Each loButton As ICommandBarButton In CommandBarManager.CommandBars("Tools").Items
+         Dim loMenuItem As New ToolStripMenuItem(loButton.Text, loButton.Image)
+         loMenuItem.Enabled = loButton.Enabled
+         loMenuItem.Visible = loButton.Visible
+         loMenuItem.ShortcutKeys = loButton.KeyBinding
+         AddHandler loMenuItem.Click, AddressOf New EmptyDelegate(AddressOf loButton.PerformClick).Click
+         ToolsMenuItem.DropDownItems.Add(loMenuItem)
+      Next
+   End Sub
+
    Private Sub CreateAddInToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateAddInToolStripMenuItem.Click
       MsgBox("TODO")
    End Sub
