@@ -22,6 +22,11 @@ Friend Module Program
         End If
 
         Directory.CreateDirectory(Folder)
+        ' The window's update check reads an empty list and so logs no error: Mono refuses a
+        ' second thread's log writer on the same file, and AutoUpdateTests logs one.
+        Dim lsList As String = Path.Combine(Path.GetTempPath(), "IxsaTec.Tests.xml")
+        Call New UpdateDataSet().WriteXml(lsList)
+        Global.IxsaTec.My.MySettings.Default("UpdateUrl") = New Uri(lsList).AbsoluteUri
         ' Closes the boxes that ProcessLauncher shows 10 seconds after a change on this thread.
         Dim loCloser As New Timer With {.Interval = 200, .Enabled = True}
         AddHandler loCloser.Tick, AddressOf CloseMessageBoxes
