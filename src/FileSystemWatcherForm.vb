@@ -356,7 +356,7 @@ Public Class FileSystemWatcherForm
    ''' Lists, after Create Add-In, the items that add-ins put on the "Tools" command bar.
    ''' </summary>
    Private Sub ToolsMenuItem_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs)
-      ' The items of the last opening go first, so that none is listed twice.
+      ' The items of the last opening are taken away first, so that none is listed twice.
       While ToolsMenuItem.DropDownItems.Count > 1
          ToolsMenuItem.DropDownItems.RemoveAt(1)
       End While
