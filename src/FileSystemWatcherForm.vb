@@ -122,8 +122,9 @@ Public Class FileSystemWatcherForm
       loRow.FileName = Path.GetFileNameWithoutExtension(e.Name)
       ' Directory is stored relative to the watched folder by cutting the m_LastDrop prefix.
       ' Watching C:\Data, an event for C:\Data\Sub\a.txt gives Directory "\Sub", FileName "a" and
-      ' Extension ".txt"; a file directly in C:\Data gives an empty Directory.
-      loRow.Directory = Path.GetDirectoryName(e.FullPath).Substring(m_LastDrop.Length)
+      ' Extension ".txt"; a file directly in C:\Data gives an empty Directory. Both paths are cut
+      ' without a trailing separator, so watching C:\Data\ gives the same rows.
+      loRow.Directory = Path.GetDirectoryName(e.FullPath).TrimEnd(Path.DirectorySeparatorChar).Substring(m_LastDrop.TrimEnd(Path.DirectorySeparatorChar).Length)
       loRow.ChangeType = e.ChangeType.ToString()
       loRow.Extension = Path.GetExtension(e.Name)
       loRow.Timestamp = Now
@@ -220,7 +221,7 @@ Public Class FileSystemWatcherForm
       My.Settings.WatchChanged = Not My.Settings.WatchChanged
 
       For Each loWatcher As FileWatcher In m_Watchers
-         loWatcher.WatchChanged = My.Settings.WatchChanged
+         loWatcher.WatchChanged = My.Settings.WatchChanged AndAlso Not PauseToolStripMenuItem.Checked
       Next
 
    End Sub
@@ -229,7 +230,7 @@ Public Class FileSystemWatcherForm
       My.Settings.WatchCreated = Not My.Settings.WatchCreated
 
       For Each loWatcher As FileWatcher In m_Watchers
-         loWatcher.WatchCreated = My.Settings.WatchCreated
+         loWatcher.WatchCreated = My.Settings.WatchCreated AndAlso Not PauseToolStripMenuItem.Checked
       Next
 
    End Sub
@@ -238,7 +239,7 @@ Public Class FileSystemWatcherForm
       My.Settings.WatchDeleted = Not My.Settings.WatchDeleted
 
       For Each loWatcher As FileWatcher In m_Watchers
-         loWatcher.WatchDeleted = My.Settings.WatchDeleted
+         loWatcher.WatchDeleted = My.Settings.WatchDeleted AndAlso Not PauseToolStripMenuItem.Checked
       Next
 
    End Sub
@@ -247,7 +248,7 @@ Public Class FileSystemWatcherForm
       My.Settings.WatchRenamed = Not My.Settings.WatchRenamed
 
       For Each loWatcher As FileWatcher In m_Watchers
-         loWatcher.WatchRenamed = My.Settings.WatchRenamed
+         loWatcher.WatchRenamed = My.Settings.WatchRenamed AndAlso Not PauseToolStripMenuItem.Checked
       Next
 
    End Sub

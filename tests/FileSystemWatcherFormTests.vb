@@ -94,6 +94,15 @@ Public Class FileSystemWatcherFormTests
         File.WriteAllText(Path.Combine(lsOther, "e.txt"), "e")
         Assert.NotNull(WaitForRow("e", "Created"))
         Directory.Delete(lsOther, True)
+
+        ' A folder with a trailing separator gives the same rows.
+        lsOther = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
+        Drag("OnDragDrop", lsOther & Path.DirectorySeparatorChar)
+        Directory.CreateDirectory(Path.Combine(lsOther, "Sub"))
+        File.WriteAllText(Path.Combine(lsOther, "Sub", "g.txt"), "g")
+        Assert.Equal("", WaitForRow("Sub", "Created").Directory)
+        Assert.Equal(Path.DirectorySeparatorChar & "Sub", WaitForRow("g", "Created").Directory)
+        Directory.Delete(lsOther, True)
     End Sub
 
     <Fact>
