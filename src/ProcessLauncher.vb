@@ -16,22 +16,21 @@ Public Class ProcessLauncher
     Private Sub Load(ByVal piServiceProvider As System.IServiceProvider) Implements IPackage.Load
         Dim lCommandBarManager As ICommandBarManager
         Dim lToolsBar As ICommandBar
-        Dim lTestButton As ICommandBarButton
         Dim lEventManager As IFileEventManager
-        Dim lTestCommand2 As IFileEvent
+        Dim lUpdateEvent As IFileEvent
 
         ' Needs a "Tools" bar and an "Update" event to exist already; both lookups throw
         ' otherwise.
         lCommandBarManager = piServiceProvider.GetService(GetType(ICommandBarManager))
 
         lToolsBar = lCommandBarManager.CommandBars("Tools")
-        lTestButton = lToolsBar.Items.AddButton("Run Scripts", AddressOf DoIt)
+        lToolsBar.Items.AddButton("Run Scripts", AddressOf DoIt)
 
 
         lEventManager = piServiceProvider.GetService(GetType(IFileEventManager))
 
-        lTestCommand2 = lEventManager.Events("Update")
-        lTestCommand2.AddCommand(AddressOf DoIt2)
+        lUpdateEvent = lEventManager.Events("Update")
+        lUpdateEvent.AddCommand(AddressOf UpdateEventHandler)
 
         m_DataTable = piServiceProvider.GetService(GetType(Data.DataTable))
     End Sub
@@ -44,10 +43,10 @@ Public Class ProcessLauncher
         MsgBox("Do It!")
     End Sub
 
-    Private Sub DoIt2(ByVal sender As System.Object, ByVal e As System.IO.FileSystemEventArgs)
+    Private Sub UpdateEventHandler(ByVal sender As System.Object, ByVal e As System.IO.FileSystemEventArgs)
         If IsNothing(m_Timer) Then
             m_Timer = New Windows.Forms.Timer
-            AddHandler m_Timer.Tick, AddressOf DoIt3
+            AddHandler m_Timer.Tick, AddressOf TimerTickHandler
             ' 10000 ms. Each change restarts the countdown, so the count shows 10 seconds after
             ' the last change.
             m_Timer.Interval = 10000
@@ -65,7 +64,7 @@ Public Class ProcessLauncher
         End If
     End Sub
 
-    Private Sub DoIt3(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimerTickHandler(ByVal sender As System.Object, ByVal e As System.EventArgs)
         m_Processing = True
         Try
             ' Disabled before the modal box so that no further tick runs this again while the box
@@ -85,9 +84,6 @@ Public Class ProcessLauncher
 
 
     Public Function Query(ByVal piQuery As QueryPackageEventArgs) As Object Implements IPackage.Query
-        Dim lQueryString As String = piQuery.Query
-
-
         Return Me
     End Function
 End Class
