@@ -1,7 +1,7 @@
 Imports Microsoft.VisualBasic.FileIO
 
 ''' <summary>
-''' Application Level Manager, an external, un-exposed version of IAddinHdst
+''' Application Level Manager, an external, un-exposed version of IAddinHost
 ''' </summary>
 ''' <remarks>Mostly manages the add-ins for the application</remarks>
 Public Class ApplicationManager
