@@ -220,36 +220,28 @@ Public Class FileSystemWatcherForm
    Private Sub ChangedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangedToolStripMenuItem.Click
       My.Settings.WatchChanged = Not My.Settings.WatchChanged
 
-      For Each loWatcher As FileWatcher In m_Watchers
-         loWatcher.WatchChanged = My.Settings.WatchChanged AndAlso Not PauseToolStripMenuItem.Checked
-      Next
+      SetWatchSettings()
 
    End Sub
 
    Private Sub CreatedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreatedToolStripMenuItem.Click
       My.Settings.WatchCreated = Not My.Settings.WatchCreated
 
-      For Each loWatcher As FileWatcher In m_Watchers
-         loWatcher.WatchCreated = My.Settings.WatchCreated AndAlso Not PauseToolStripMenuItem.Checked
-      Next
+      SetWatchSettings()
 
    End Sub
 
    Private Sub DeletedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeletedToolStripMenuItem.Click
       My.Settings.WatchDeleted = Not My.Settings.WatchDeleted
 
-      For Each loWatcher As FileWatcher In m_Watchers
-         loWatcher.WatchDeleted = My.Settings.WatchDeleted AndAlso Not PauseToolStripMenuItem.Checked
-      Next
+      SetWatchSettings()
 
    End Sub
 
    Private Sub RenamedToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RenamedToolStripMenuItem.Click
       My.Settings.WatchRenamed = Not My.Settings.WatchRenamed
 
-      For Each loWatcher As FileWatcher In m_Watchers
-         loWatcher.WatchRenamed = My.Settings.WatchRenamed AndAlso Not PauseToolStripMenuItem.Checked
-      Next
+      SetWatchSettings()
 
    End Sub
 
